@@ -1,0 +1,19 @@
+Imports System.Runtime.InteropServices
+
+Public Module ShutdownTest
+
+   Private Declare Function ExitWindowsEx Lib "user32" ( _
+         ByVal uFlags As Integer, ByVal dwReserved As Integer) As Integer
+
+   Private Enum ExitWindowsFlags
+      Logoff = 0
+      Shutdown = 1
+      Reboot = 2
+      Force = 4
+   End Enum
+
+   Public Sub Main()
+      ' Flags 0 means Logoff, so only the current user's session ends.
+      ExitWindowsEx(0, 0)
+   End Sub
+End Module

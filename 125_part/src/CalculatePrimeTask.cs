@@ -1,0 +1,82 @@
+using System;
+using System.IO;
+using Microsoft.VisualBasic;
+using TaskComponent;
+
+
+public class CalculatePrimeTask : IGenericTask
+{
+	public CalculatePrimeTask()
+	{
+	}
+
+	public byte[] DoTask(byte[] inputData)
+	{
+
+		int i;
+		int lower;
+		int upper;
+		int j;
+		int[] numbers;
+		int[] factor;
+		int Count = 0;
+		int Max;
+		int prc;
+        
+		MemoryStream myStream = new MemoryStream(inputData);
+		prc = 0;
+		BinaryReader br = new BinaryReader(myStream);
+
+		lower = br.ReadInt32();
+		upper = br.ReadInt32();
+		br.Close();
+
+		numbers = new int[(upper - lower + 1)];
+		for (i = 0; i <= numbers.GetUpperBound(0); i++)
+		{
+			numbers[i] = lower;
+			lower++;
+		}
+
+		Max = (int) System.Math.Round(System.Math.Floor(System.Math.Sqrt((double) upper)));
+		factor = new int[(numbers.GetUpperBound(0) + 1)];
+		for (i = 0; i <= numbers.GetUpperBound(0); i++)
+		{
+			for (j = 2; j <= Max; j++)
+			{
+				if ((numbers[i] != j) & ((numbers[i] % j) == 0))
+				{
+					factor[i] = 1;
+				}
+			}
+		}
+		for (i = 0; i <= factor.GetUpperBound(0); i++)
+		{
+			if (factor[i] == 0)
+			{
+				Count++;
+			}
+		}
+
+		int[] primes = new int[(Count - 1 + 1)];
+
+		for (i = 0; i <= factor.GetUpperBound(0); i++)
+		{
+			if (factor[i] == 0)
+			{
+				primes[prc] = numbers[i];
+				prc++;
+			}
+		}
+
+		myStream = new MemoryStream();
+		BinaryWriter BW = new BinaryWriter(myStream);
+
+		foreach(int prime in primes)
+		{
+			BW.Write(prime);
+		}
+		return myStream.ToArray();
+
+	}
+}

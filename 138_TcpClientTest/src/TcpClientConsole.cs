@@ -1,0 +1,66 @@
+using Microsoft.VisualBasic;
+using Microsoft.VisualBasic.CompilerServices;
+using System;
+using System.Data;
+using System.IO;
+using System.Net;
+using System.Net.Sockets;
+using System.Threading;
+
+namespace TcpClientTest
+{
+	[StandardModule]
+	public sealed class TcpClientConsole
+	{
+		private static NetworkStream Stream;
+
+		[STAThread]
+		public static void Main()
+		{
+			// The one-second pause gives a server started alongside this client time to begin
+			// listening before Connect is tried.
+			Thread.Sleep(TimeSpan.FromSeconds(1.0));
+			TcpClient tcpClient = new TcpClient();
+			try
+			{
+				Console.WriteLine("Verbindungsversuch mit Server über Anschluss 8000.");
+				tcpClient.Connect(IPAddress.Parse("127.0.0.1"), 8000);
+				Console.WriteLine("Verbindung hergestellt.");
+				checked
+				{
+					TcpClientConsole.Stream = tcpClient.GetStream();
+					BinaryReader binaryReader;
+					BinaryWriter binaryWriter = new BinaryWriter(TcpClientConsole.Stream);
+					binaryReader = new BinaryReader(TcpClientConsole.Stream);
+					binaryWriter.Write("Hallo");
+					// BinaryWriter.Write(string) and ReadString use a length-prefixed format, so
+					// the server must read and write with the same encoding; ReadString blocks
+					// until a full reply arrives.
+					if (StringType.StrCmp(binaryReader.ReadString(), "OK", false) == 0)
+					{
+						Console.WriteLine("Verbunden.");
+						Console.WriteLine("Enter drücken, um Verbindung zu trennen.");
+						Console.ReadLine();
+						Console.WriteLine("Trenne Verbindung...");
+						binaryWriter.Write("Bye");
+					}
+					else
+					{
+						Console.WriteLine("Verbindung nicht beendet.");
+					}
+					tcpClient.Close();
+					Console.WriteLine("Anschluss geschlossen.");
+				}
+			}
+			catch (Exception ex)
+			{
+				ProjectData.SetProjectError(ex);
+				Exception ex2 = ex;
+				Console.WriteLine(ex2.ToString());
+				ProjectData.ClearProjectError();
+			}
+			// Keeps the console open after success or failure so the output can be read.
+			Console.ReadLine();
+		}
+	}
+}
