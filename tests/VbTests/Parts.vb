@@ -41,9 +41,10 @@ Public Module PartRunner
 End Module
 
 ' Drives a part's form in this process: loads the built program, opens the form, clicks its controls by name and
-' closes and records the message boxes that come up meanwhile.
+' closes and records the message boxes that come up meanwhile; a file dialog that opens is given FileToOpen.
 Public Module FormDriver
     Public ReadOnly Messages As New List(Of String)
+    Public FileToOpen As String
     Private WithEvents Closer As New Timer() With {.Interval = 100}
 
     Public Function Open(part As String, program As String, formType As String) As Form
@@ -69,13 +70,28 @@ Public Module FormDriver
         Return New List(Of String)(Messages)
     End Function
 
-    Private Sub CloseMessageBoxes() Handles Closer.Tick
+    Private Sub AnswerDialogs() Handles Closer.Tick
         For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
-            Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-            If text IsNot Nothing Then
-                Messages.Add(CStr(text.GetValue(f)))
+            Dim owner = Field(f, "owner")
+            If Field(f, "msgbox_text") IsNot Nothing Then
+                Messages.Add(CStr(Field(f, "msgbox_text")))
                 f.Close()
+            ElseIf TypeOf owner Is FileDialog AndAlso FileToOpen IsNot Nothing Then
+                CType(Field(owner, "fileNameComboBox"), ComboBox).Text = FileToOpen
+                FileToOpen = Nothing
+                CType(Field(owner, "openSaveButton"), Button).PerformClick()
             End If
         Next
     End Sub
+
+    ' A private field of Mono's dialog classes, Nothing where the object has none.
+    Private Function Field(o As Object, name As String) As Object
+        Dim t As Type = If(o Is Nothing, Nothing, o.GetType())
+        Do Until t Is Nothing
+            Dim f As FieldInfo = t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance)
+            If f IsNot Nothing Then Return f.GetValue(o)
+            t = t.BaseType
+        Loop
+        Return Nothing
+    End Function
 End Module
