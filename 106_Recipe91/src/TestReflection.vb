@@ -27,9 +27,9 @@ Public Module TestReflection
                       Windows.Forms.Application.CompanyName)
     Console.WriteLine("Produkt: " & _
                       Windows.Forms.Application.ProductName)
-    Console.WriteLine("Kultur: " & _
-                      Windows.Forms.Application.CurrentCulture.ToString())
     Console.WriteLine("Kultur-Code: " & _
+                      Windows.Forms.Application.CurrentCulture.ToString())
+    Console.WriteLine("Kultur: " & _
                       Windows.Forms.Application.CurrentCulture.DisplayName)
 
     ' Waits for Enter so the console window stays open.

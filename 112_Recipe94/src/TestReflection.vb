@@ -95,7 +95,7 @@ Public Module TestReflection
                                                  BindingFlags.NonPublic Or _
                                                  BindingFlags.Public)
         Console.WriteLine(New String("-"c, 79))
-        Console.WriteLine("**** Instanzenfelder auflisten ****")
+        Console.WriteLine("**** Instanzeneigenschaften ****")
         Console.WriteLine(New String("-"c, 79))
         PrintMembers(Properties)
         
