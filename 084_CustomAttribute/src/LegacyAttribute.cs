@@ -80,6 +80,8 @@ namespace CustomAttribute
 
         C = 2,
 
-        VBScript = 3
+        VBScript = 3,
+
+        VisualStudio = 4
     }
 }

@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 Public Class Person
-    Implements IComparable
+    Implements IComparable, ICloneable
 
     Private _Vorname As String
     Private _Nachname As String
@@ -52,5 +52,9 @@ Public Class Person
 
         Return vergleichsgrad
 
+    End Function
+
+    Public Function Clone() As Object Implements ICloneable.Clone
+        Return MemberwiseClone()
     End Function
 End Class

@@ -1,0 +1,3 @@
+Public Interface ILogger
+    Sub Log(ByVal message As String)
+End Interface
