@@ -5,7 +5,7 @@ Public Module WorkingPath
     Public Sub Main()
         Console.WriteLine("Benutze: " & _
             Directory.GetCurrentDirectory())
-        Console.Write("Der relative Pfad myfile.txt will wird automatisch zu ")
+        Console.Write("Der relative Pfad myfile.txt wird automatisch zu ")
         ' Resolves against the working directory; myfile.txt need not exist.
         Console.WriteLine(Path.GetFullPath("myfile.txt"))
         Console.WriteLine("Das aktuelle Verzeichnis ändern in c:\")

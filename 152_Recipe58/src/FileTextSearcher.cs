@@ -129,7 +129,8 @@ namespace Recipe_5_8
                     }
                     else
                     {
-                        // Reset the search position if a character doesn't match
+                        // On a mismatch, start again one character after where the partial match began
+                        fs.Position = fs.Position - SearchPos;
                         SearchPos = 0;
                     }
 

@@ -1,0 +1,3 @@
+Module Modul1
+    Dim MyVariable As Integer = 5
+End Module

@@ -1,0 +1,3 @@
+Module Modul2
+    Dim Zahl As Integer = 7
+End Module
