@@ -42,6 +42,7 @@ public class CalculatePrimeTask : IGenericTask
 		factor = new int[(numbers.GetUpperBound(0) + 1)];
 		for (i = 0; i <= numbers.GetUpperBound(0); i++)
 		{
+			if (numbers[i] < 2) factor[i] = 1;
 			for (j = 2; j <= Max; j++)
 			{
 				if ((numbers[i] != j) & ((numbers[i] % j) == 0))

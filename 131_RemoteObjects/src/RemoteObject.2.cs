@@ -1,6 +1,6 @@
 namespace RemoteObjects
 {
-    public class RemoteObject : System.MarshalByRefObject
+    public partial class RemoteObject : System.MarshalByRefObject
     {
         public System.Data.DataSet GetCustomerDs()
         {

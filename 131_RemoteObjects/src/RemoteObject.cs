@@ -6,7 +6,7 @@ namespace RemoteObjects
     /// Deriving from MarshalByRefObject makes remote callers get a proxy, so each call runs here
     /// and blocks the caller.
     /// </summary>
-    public class RemoteObject : MarshalByRefObject
+    public partial class RemoteObject : MarshalByRefObject
     {
 
         public RemoteObject()

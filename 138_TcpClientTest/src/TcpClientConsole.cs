@@ -43,6 +43,7 @@ namespace TcpClientTest
 						Console.ReadLine();
 						Console.WriteLine("Trenne Verbindung...");
 						binaryWriter.Write("Bye");
+						binaryReader.ReadString();
 					}
 					else
 					{
