@@ -25,7 +25,7 @@ Public Class Form1
     ''' Without NoDefault, a missing file plays the system default sound instead.
     ''' </summary>
     Private Declare Function PlaySound Lib "WINMM.DLL" Alias "sndPlaySoundA" ( _
-                        ByVal lpszSoundName As String, ByVal uFlags As Integer) As Integer
+                        <MarshalAs(UnmanagedType.LPStr)> ByVal lpszSoundName As String, ByVal uFlags As Integer) As Integer
 
     ''' <summary>
     ''' Sync blocks the UI thread until the sound ends, so the cursor is reset only afterwards.
