@@ -25,7 +25,7 @@ Public Module GetQueues
             ' queue, and messages arriving later are not shown.
             For Each Message In arrMessages
                 Console.WriteLine(Message.Id.ToString())
-                Console.WriteLine(Message.Body.ToString())
+                Console.WriteLine(New StreamReader(Message.BodyStream).ReadToEnd())
             Next
 
             Console.WriteLine()

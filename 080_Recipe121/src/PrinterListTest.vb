@@ -10,12 +10,12 @@ Public Module PrinterListTest
       If ps.IsValid Then
         Dim j As PrinterResolution
         Dim k As PaperSize
-        Console.WriteLine("Unterstüzte Auflösungen:")
+        Console.WriteLine("Unterstützte Auflösungen:")
         For Each j In ps.PrinterResolutions
           Console.WriteLine("  " & j.ToString)
         Next
         Console.WriteLine()
-        Console.WriteLine("Unterstüzte Papiergrößen:")
+        Console.WriteLine("Unterstützte Papiergrößen:")
         For Each k In ps.PaperSizes
           ' Lists only sizes whose Kind value is a named PaperKind member; any other numeric kind
           ' is skipped.
