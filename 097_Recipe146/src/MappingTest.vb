@@ -40,7 +40,7 @@ Public Module MappingTest
             ' Mit TablMapping arbeitende Fill-Methode
             ' Ohne Tabellennamen: Table, 2 .....
             Dim RecordsAffected As Integer = _
-                DataAdapter.Fill(DataSet, "Shippers")
+                DataAdapter.Fill(DataSet, "Table")
 
             ' DataTable Name: Shippers
             Console.WriteLine(" Die DataTable hat den Namen: " + _
