@@ -2,7 +2,7 @@ Imports System.Web.Services
 
 Namespace GalvaTia
 
-<WebService(Namespace:="http://services.example/webservices")> _
+<WebService(Namespace:="http://tempuri.org/")> _
 Public Class SessionTest
     Inherits System.Web.Services.WebService
 
