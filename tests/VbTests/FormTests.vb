@@ -16,11 +16,11 @@ Public Class FormTests
     <Fact>
     Public Sub P118_ReflectsChosenAssemblyAndRejectsOtherFiles()
         Dim f = Open("118", "Reflection.exe", "Reflection.Form1")
-        FileToOpen = IO.Path.Combine(BinFolder("003"), "Recipe219.exe")
+        ChosenPath = IO.Path.Combine(BinFolder("003"), "Recipe219.exe")
         Click(f, "cmdReflect")
         Assert.StartsWith("Reflektiere Assembly : Recipe219,", Find(f, "lblAssembly").Text)
         Assert.Contains("Recipe_2_19.Module1", CType(Find(f, "treeTypes"), Windows.Forms.TreeView).Nodes.Cast(Of Windows.Forms.TreeNode).Select(Function(n) n.Text))
-        FileToOpen = IO.Path.Combine(BinFolder("003"), "Recipe219.exe.config")
+        ChosenPath = IO.Path.Combine(BinFolder("003"), "Recipe219.exe.config")
         Assert.Contains("System.BadImageFormatException", Click(f, "cmdReflect").Single())
         f.Close()
     End Sub

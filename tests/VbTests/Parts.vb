@@ -41,10 +41,10 @@ Public Module PartRunner
 End Module
 
 ' Drives a part's form in this process: loads the built program, opens the form, clicks its controls by name and
-' closes and records the message boxes that come up meanwhile; a file dialog that opens is given FileToOpen.
+' closes and records the message boxes that come up meanwhile; a file or folder dialog that opens is given ChosenPath.
 Public Module FormDriver
     Public ReadOnly Messages As New List(Of String)
-    Public FileToOpen As String
+    Public ChosenPath As String
     Private WithEvents Closer As New Timer() With {.Interval = 100}
 
     Public Function Open(part As String, program As String, formType As String) As Form
@@ -76,10 +76,15 @@ Public Module FormDriver
             If Field(f, "msgbox_text") IsNot Nothing Then
                 Messages.Add(CStr(Field(f, "msgbox_text")))
                 f.Close()
-            ElseIf TypeOf owner Is FileDialog AndAlso FileToOpen IsNot Nothing Then
-                CType(Field(owner, "fileNameComboBox"), ComboBox).Text = FileToOpen
-                FileToOpen = Nothing
+            ElseIf TypeOf owner Is FileDialog AndAlso ChosenPath IsNot Nothing Then
+                CType(Field(owner, "fileNameComboBox"), ComboBox).Text = ChosenPath
+                ChosenPath = Nothing
                 CType(Field(owner, "openSaveButton"), Button).PerformClick()
+            ElseIf TypeOf owner Is FolderBrowserDialog AndAlso ChosenPath IsNot Nothing Then
+                Dim tree = Field(owner, "folderBrowserTreeView")
+                tree.GetType().GetProperty("SelectedPath").SetValue(tree, ChosenPath)
+                ChosenPath = Nothing
+                CType(Field(owner, "okButton"), Button).PerformClick()
             End If
         Next
     End Sub

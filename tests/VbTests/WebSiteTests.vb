@@ -39,15 +39,7 @@ Public Class WebSiteTests
         Dim file As String = Path.Combine(Path.GetTempPath(), "Upload-" & Guid.NewGuid().ToString() & ".txt")
         System.IO.File.WriteAllText(file, "Eigene Daten " & Date.Now.Ticks)
         Dim f = Open("071", "Recipe168.exe", "Recipe16_8.Form1")
-        Dim picker As New Timer() With {.Interval = 300}
-        AddHandler picker.Tick, Sub()
-                                    For Each d As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o IsNot f).ToList()
-                                        picker.Stop()
-                                        d.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                        d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
-                                    Next
-                                End Sub
-        picker.Start()
+        ChosenPath = file
         Assert.Equal({"Upload complete."}, Click(f, "cmdUpload"))
         f.Close()
         Dim stored As String = Path.Combine(Root, "stubs", "state", "galvatia", "GalvaTiaWebServices", "Upload", Path.GetFileName(file))

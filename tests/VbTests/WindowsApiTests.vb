@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
@@ -41,24 +40,9 @@ Public Class WindowsApiTests
     Public Sub P010_ShowsChosenFolder()
         Dim f = Open("010", "Recipe1015.exe", "Recipe_10_15.Form1")
         Dim home = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
-        Using t As New Timer With {.Interval = 100, .Enabled = True}
-            AddHandler t.Tick, Sub() ChooseFolder(home)
-            Assert.Equal({"Sie haben gewählt: " & home}, Click(f, "cmdTest"))
-        End Using
+        ChosenPath = home
+        Assert.Equal({"Sie haben gewählt: " & home}, Click(f, "cmdTest"))
         f.Close()
-    End Sub
-
-    ' Picks a folder in Mono's open folder dialog and presses OK.
-    Private Shared Sub ChooseFolder(path As String)
-        Const Hidden = BindingFlags.NonPublic Or BindingFlags.Instance
-        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
-            Dim owner = form.GetType().GetField("owner", Hidden)
-            Dim dialog = TryCast(owner?.GetValue(form), FolderBrowserDialog)
-            If dialog Is Nothing Then Continue For
-            Dim tree = GetType(FolderBrowserDialog).GetField("folderBrowserTreeView", Hidden).GetValue(dialog)
-            tree.GetType().GetProperty("SelectedPath").SetValue(tree, path)
-            CType(GetType(FolderBrowserDialog).GetField("okButton", Hidden).GetValue(dialog), Button).PerformClick()
-        Next
     End Sub
 
     <Fact>
