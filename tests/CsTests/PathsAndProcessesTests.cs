@@ -2,7 +2,6 @@ using System;
 using System.Collections;
 using System.IO;
 using System.Linq;
-using System.Reflection;
 using Xunit;
 using static VbTests.PartRunner;
 
@@ -23,7 +22,7 @@ public class PathsAndProcessesTests
         Directory.CreateDirectory(dir);
         File.WriteAllText(Path.Combine(dir, "a.vb"), "Dim MMyVariable");
         File.WriteAllText(Path.Combine(dir, "b.vb"), "Dim MyMyVariable");
-        Type searcher = Assembly.LoadFrom(Path.Combine(BinFolder("152"), "Recipe58.exe")).GetType("Recipe_5_8.FileTextSearcher");
+        Type searcher = Program("152", "Recipe58.exe").GetType("Recipe_5_8.FileTextSearcher");
         object s = Activator.CreateInstance(searcher, "*.vb", "MyVariable");
         searcher.GetMethod("Search").Invoke(s, new object[] { dir });
         var found = ((ArrayList)searcher.GetProperty("Matches").GetValue(s)).Cast<FileInfo>().Select(f => f.Name).OrderBy(n => n).ToArray();

@@ -12,7 +12,7 @@ Public Class ConsoleTests
 
     ' Calls a private function of a part's module, the rule its job rests on.
     Private Shared Function CallRule(part As String, program As String, typeName As String, name As String, ParamArray args() As Object) As Object
-        Dim t As Type = Assembly.LoadFrom(Path.Combine(BinFolder(part), program)).GetType(typeName)
+        Dim t As Type = PartRunner.Program(part, program).GetType(typeName)
         Return t.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, args)
     End Function
 
@@ -25,14 +25,14 @@ Public Class ConsoleTests
     <Fact>
     Public Sub P006_P110_TypedCollectionsHoldKunden()
         Assert.Equal("", Run("006", ""))
-        Dim asm = Assembly.LoadFrom(Path.Combine(BinFolder("006"), "Recipe316.exe"))
+        Dim asm = PartRunner.Program("006", "Recipe316.exe")
         Dim list As Object = asm.CreateInstance("Recipe_3_16.KundeCollection")
         list.Add(Activator.CreateInstance(asm.GetType("Recipe_3_16.Kunde"), 1001, "Henry", "Bloge"))
         Assert.Equal("Bloge", list(0).Nachname)
         Assert.Throws(Of ArgumentOutOfRangeException)(Sub() list.Remove(1))
 
         Assert.Equal("", Run("110", ""))
-        asm = Assembly.LoadFrom(Path.Combine(BinFolder("110"), "Recipe317.exe"))
+        asm = PartRunner.Program("110", "Recipe317.exe")
         Dim dictionary As Object = asm.CreateInstance("Recipe_3_17.KundeDictionary")
         dictionary.Add(1001, Activator.CreateInstance(asm.GetType("Recipe_3_17.Kunde"), 1001, "Henry", "Bloge"))
         Assert.Equal("Henry", dictionary(1001).Vorname)

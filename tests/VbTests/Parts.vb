@@ -34,6 +34,11 @@ Public Module PartRunner
         End Using
     End Function
 
+    ' A part's built program (or library), loaded into this process.
+    Public Function Program(part As String, file As String) As Assembly
+        Return Assembly.LoadFrom(Path.Combine(BinFolder(part), file))
+    End Function
+
     ' The folder a part's program runs in.
     Public Function BinFolder(part As String) As String
         Return Path.Combine(Directory.GetDirectories(Root, part & "_*")(0), "src", "bin", "Debug")
@@ -48,9 +53,8 @@ Public Module FormDriver
     Private WithEvents Closer As New Timer() With {.Interval = 100}
 
     Public Function Open(part As String, program As String, formType As String) As Form
-        Dim folder As String = BinFolder(part)
-        Environment.CurrentDirectory = folder
-        Dim form As Form = CType(Assembly.LoadFrom(Path.Combine(folder, program)).CreateInstance(formType), Form)
+        Environment.CurrentDirectory = BinFolder(part)
+        Dim form As Form = CType(PartRunner.Program(part, program).CreateInstance(formType), Form)
         Messages.Clear()
         Closer.Start()
         form.Show()

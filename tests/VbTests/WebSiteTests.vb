@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Net
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
 
@@ -9,7 +8,7 @@ Public Class WebSiteTests
     Const Site As String = "http://localhost/GalvaTiaWebServices/"
 
     Private Shared Function Proxy(part As String, file As String, type As String) As Object
-        Return Assembly.LoadFrom(Path.Combine(BinFolder(part), file)).CreateInstance(type)
+        Return PartRunner.Program(part, file).CreateInstance(type)
     End Function
 
     <Fact>
