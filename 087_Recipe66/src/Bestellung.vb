@@ -58,7 +58,8 @@ Public Class Bestellung
         ' This matches Produkt elements at any depth, in document order.
         For Each node In coll
             ' Child nodes are read by position, so a comment before them shifts the fields.
-            arr.Add(New Produkt(node.Attributes.Item(0).Value, node.ChildNodes(0).InnerText, XmlConvert.ToDecimal(node.ChildNodes(1).InnerText)))
+            ' Decimal.Parse follows the current culture.
+            arr.Add(New Produkt(node.Attributes.Item(0).Value, node.ChildNodes(0).InnerText, Decimal.Parse(node.ChildNodes(1).InnerText)))
         Next
         ' With no Produkt elements this gives an empty array, not Nothing.
         Produkte = CType(arr.ToArray(GetType(Produkt)), Produkt())

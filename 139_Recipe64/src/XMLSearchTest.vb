@@ -23,8 +23,8 @@ Module XmlSearchTest
         Dim n As XmlNode
 
         For Each n In PricesList
-            ' An empty Preis element has no child and throws.
-            Gesamtpreis += XmlConvert.ToDecimal(n.ChildNodes(0).Value)
+            ' Parsed with the current culture; an empty Preis element has no child and throws.
+            Gesamtpreis += Decimal.Parse(n.ChildNodes(0).Value)
         Next
 
         Console.WriteLine("Gesamtpreis der Bestellung: " & _

@@ -14,12 +14,10 @@
 
 #define SND_ASYNC 0x1
 #define SND_LOOP 0x8
-#define SND_NOSTOP 0x10
 
 static pthread_mutex_t lock = PTHREAD_MUTEX_INITIALIZER;
 static pthread_cond_t changed = PTHREAD_COND_INITIALIZER;
 static unsigned current; /* the sound now playing; a new call or a stop moves it on */
-static int playing;
 
 static void record(const char *format, const char *text, unsigned flags)
 {
@@ -70,7 +68,6 @@ static void *play(void *arg)
 		end.tv_nsec = (end.tv_nsec + s->ms % 1000 * 1000000) % 1000000000;
 		while (current == s->id && pthread_cond_timedwait(&changed, &lock, &end) != ETIMEDOUT);
 	} while (current == s->id && s->loop && s->ms > 0);
-	if (current == s->id) playing = 0;
 	pthread_mutex_unlock(&lock);
 	free(s);
 	return NULL;
@@ -83,7 +80,7 @@ int sndPlaySoundA(const char *name, unsigned flags)
 	long ms = name ? wave_length(name) : 0;
 	record("sndPlaySoundA %s, flags %#x\n", name ? name : "NULL (stop)", flags);
 	pthread_mutex_lock(&lock);
-	if (name && (ms < 0 || (playing && (flags & SND_NOSTOP)))) {
+	if (name && ms < 0) {
 		pthread_mutex_unlock(&lock);
 		return 0;
 	}
@@ -91,7 +88,6 @@ int sndPlaySoundA(const char *name, unsigned flags)
 	s->id = ++current;
 	s->ms = ms;
 	s->loop = flags & SND_LOOP;
-	playing = name != NULL;
 	pthread_cond_broadcast(&changed);
 	pthread_mutex_unlock(&lock);
 	if (!name)

@@ -74,12 +74,14 @@ Public Class PathsAndProcessesTests
 
     <Fact>
     Public Sub P074_ClosesExcel()
-        Dim excel = Process.Start(Path.Combine(Root, "stubs", "state", "excel"), "infinity")
+        Dim excel As New ProcessStartInfo(Path.Combine(Root, "stubs", "excel", "start")) With {.UseShellExecute = False}
+        excel.EnvironmentVariables("state") = Path.Combine(Root, "stubs", "state")
+        Process.Start(excel).WaitForExit()
+        Do Until Process.GetProcessesByName("excel").Any() : Threading.Thread.Sleep(100) : Loop
         Dim output = Run("074", "")
-        Dim closed = excel.WaitForExit(5000)
-        If Not closed Then excel.Kill()
-        Assert.True(closed)
-        Assert.Matches("Die Anwendung wurde normal beendet\.|Das Anwendungsende wurde erzwungen\.", output)
+        Assert.Contains("Die Anwendung wurde normal beendet.", output)
+        Assert.DoesNotContain("erzwungen", output)
+        Assert.Empty(Process.GetProcessesByName("excel"))
     End Sub
 
     <Fact>
