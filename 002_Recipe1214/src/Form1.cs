@@ -39,7 +39,11 @@ namespace Recipe_12_14
             // area fills 290x190 starting at (5,5).
             e.Graphics.FillRectangle(brush2, (5), (5),
                 (this.ClientRectangle.Width - 10), (this.ClientRectangle.Height - 10));
-            e.Graphics.DrawString("Test", new Font("Arial", 14), brush1, 10, 10);
+            Font font = new Font("Arial", 14);
+            e.Graphics.DrawString("Test", font, brush1, 10, 10);
+            font.Dispose();
+            brush1.Dispose();
+            brush2.Dispose();
         }
     }
 }

@@ -20,6 +20,7 @@ Public Module XmlBinaryTest
         ' over Int32.MaxValue bytes makes ToInt32 throw.
         Dim logoBuffer(Convert.ToInt32(fs.Length) - 1) As Byte
         fs.Read(logoBuffer, 0, logoBuffer.Length)
+        fs.Close()
 
         ' Byte-Array in Base64-String konvertieren
         Dim strBase64 As String = Convert.ToBase64String(logoBuffer)

@@ -54,6 +54,7 @@ Public Class Form1
         Dim bt As Button
         For Each bt In DynamicButtons
             Me.Controls.Remove(bt)
+            bt.Dispose()
         Next
         DynamicButtons.Clear()
         ' The next added button is numbered 1 again.

@@ -43,7 +43,9 @@ Public Class TicketTest
     Public Ticket As TicketHeader
     <WebMethod(), SoapHeader("Ticket", Direction:=SoapHeaderDirection.Out)> _
     Public Function Login(ByVal userName As String, ByVal password As String) As Boolean
-        If (password = "test") Then
+        ' The one account that may log in is named in the site's Web.config.
+        If (userName = System.Web.Configuration.WebConfigurationManager.AppSettings("TicketUser") AndAlso _
+            password = System.Web.Configuration.WebConfigurationManager.AppSettings("TicketPassword")) Then
             Ticket = New TicketHeader()
             Ticket.Ticket = Guid.NewGuid()
             Application(Ticket.Ticket.ToString) = Ticket

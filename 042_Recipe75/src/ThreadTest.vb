@@ -22,10 +22,10 @@ Public Module ThreadTest
 
     ' Wenn der Benutzer die Eingabetaste drückt und die Threads
     ' noch nicht beendet sind, müssen sie beendet werden.
-    If (threadA.ThreadState And ThreadState.Running) = 0 Then
+    If threadA.IsAlive Then
       threadA.Abort()
     End If
-    If (threadB.ThreadState And ThreadState.Running) = 0 Then
+    If threadB.IsAlive Then
       threadB.Abort()
     End If
   End Sub

@@ -5,8 +5,8 @@ Public Module StartModule
 		Dim startForm As New Form1()
 		startForm.ShowDialog()
 		' Closing a modal dialog hides rather than disposes it, so the same instance can be
-		' reshown.
-		startForm.Show()
+		' reshown; Run keeps the program going until it is closed again.
+		System.Windows.Forms.Application.Run(startForm)
 
 	End Sub
 

@@ -35,8 +35,10 @@ Public Class Form1
         t.Start()
 
         ' The key is the lookup's Guid as a string; LookupCompleted removes the entry with the
-        ' same string taken from e.TaskGuid.
-        TaskThreads.Add(objWeatherLookup.Guid.ToString(), t)
+        ' same string taken from e.TaskGuid, under the same lock.
+        SyncLock TaskThreads
+            TaskThreads.Add(objWeatherLookup.Guid.ToString(), t)
+        End SyncLock
 
     End Sub
 
@@ -63,18 +65,20 @@ Public Class Form1
         ' alle Threads abbrechen, die noch am Laufen sind
         Dim enuTasks As IDictionaryEnumerator
 
-        enuTasks = TaskThreads.GetEnumerator()
+        SyncLock TaskThreads
+            enuTasks = TaskThreads.GetEnumerator()
 
-        Do While enuTasks.MoveNext
+            Do While enuTasks.MoveNext
 
-            Dim aEntry As DictionaryEntry = enuTasks.Current
-            Dim currentThread As Thread = aEntry.Value
+                Dim aEntry As DictionaryEntry = enuTasks.Current
+                Dim currentThread As Thread = aEntry.Value
 
-            If (currentThread.ThreadState And System.Threading.ThreadState.Running) = System.Threading.ThreadState.Running Then
-                currentThread.Abort()
-            End If
+                If currentThread.IsAlive Then
+                    currentThread.Abort()
+                End If
 
-        Loop
+            Loop
+        End SyncLock
 
     End Sub
 

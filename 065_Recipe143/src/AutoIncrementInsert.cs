@@ -37,15 +37,16 @@ namespace Recipe_14_3
             }
             catch (Exception Ex)
             {
+                // Without the Shippers table there is nothing to insert: the error stays readable until Enter.
                 Console.WriteLine(Ex.ToString());
+                Console.ReadLine();
+                return;
             }
             finally
             {
                 Connection.Close();
             }
 
-            // Fill must succeed first; if it failed, the Shippers table does not exist and this
-            // line throws outside any try block.
             TestRow = Data.Tables["Shippers"].NewRow();
             TestRow["CompanyName"] = "Test Company";
             TestRow["Phone"] = "(503) 555-9931";

@@ -17,7 +17,7 @@ Partial Public Class Form1
         'Datei öffnen und in ein Byte-Array einlesen
         Dim f1 As New OpenFileDialog()
         If f1.ShowDialog() = DialogResult.OK Then
-            Dim fs As New FileStream(f1.FileName, FileMode.Open)
+            Dim fs As New FileStream(f1.FileName, FileMode.Open, FileAccess.Read)
             ' Upper bound is length minus one, so an empty file gives an empty array.
             Dim data(CInt(fs.Length) - 1) As Byte
             fs.Read(data, 0, CInt(fs.Length))

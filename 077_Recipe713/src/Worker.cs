@@ -4,7 +4,8 @@ namespace Recipe_7_13
 {
 	public class Worker
 	{
-		bool _IsCompleted;
+		// Set by a pool thread and polled by Main in a loop, so every read must see the latest value.
+		volatile bool _IsCompleted;
 		public Worker()
 		{}
 	public bool IsCompleted

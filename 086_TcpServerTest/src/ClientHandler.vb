@@ -20,18 +20,22 @@ Public Class ClientHandler
         ' the same string format.
         Dim ClientReader As New BinaryReader(ClientStream)
 
-        If ClientReader.ReadString = "Hallo" Then
-            ClientWriter.Write("OK")
-            Console.WriteLine(ID & ": Verbindung beendet.")
-            ' Every message before "Bye" is read and discarded; ReadString throws if the stream
-            ' ends first.
-            Do
-            Loop While ClientReader.ReadString <> "Bye"
-            Console.WriteLine(ID & ": Verbindungstrennungsanforderung empfangen.")
-            ClientWriter.Write("Bye")
-        Else
-            Console.WriteLine(ID & ": Verbindung konnte nicht beendet werden.")
-        End If
+        Try
+            If ClientReader.ReadString = "Hallo" Then
+                ClientWriter.Write("OK")
+                Console.WriteLine(ID & ": Verbindung beendet.")
+                ' Every message before "Bye" is read and discarded; a client that leaves first
+                ' ends the read with an IOException.
+                Do
+                Loop While ClientReader.ReadString <> "Bye"
+                Console.WriteLine(ID & ": Verbindungstrennungsanforderung empfangen.")
+                ClientWriter.Write("Bye")
+            Else
+                Console.WriteLine(ID & ": Verbindung konnte nicht beendet werden.")
+            End If
+        Catch ex As IOException
+            Console.WriteLine(ID & ": " & ex.Message)
+        End Try
 
         ' Reached after a wrong greeting too, which closes without any reply.
         Client.Close()

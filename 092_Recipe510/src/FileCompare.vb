@@ -24,7 +24,7 @@ Public Module FileCompare
             Dim File1Stream As System.IO.FileStream
             ' FileMode.Open requires an existing file; a missing path makes the constructor throw.
             File1Stream = New System.IO.FileStream(args(0), _
-                System.IO.FileMode.Open)
+                System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim HashValue1() As Byte = SHA1.ComputeHash(File1Stream)
             ' Closing here releases the first file before the second is opened, so both arguments
             ' may name the same file.
@@ -32,7 +32,7 @@ Public Module FileCompare
 
             Dim File2Stream As System.IO.FileStream
             File2Stream = New System.IO.FileStream(args(1), _
-                System.IO.FileMode.Open)
+                System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim HashValue2() As Byte = SHA1.ComputeHash(File2Stream)
             File2Stream.Close()
 

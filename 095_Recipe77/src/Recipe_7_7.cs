@@ -22,7 +22,7 @@ namespace Recipe_7_7 {
 
 			Console.WriteLine("Zum vorzeitigen Beenden Taste drücken...");
 			Console.ReadLine();
-			if ((t.ThreadState & 0) == 0) {
+			if (t.IsAlive) {
 				t.Abort();
 			}
 		}
@@ -51,9 +51,8 @@ namespace Recipe_7_7 {
 			FileStream fs;
 			BinaryWriter bw = null;
 			try {
-				// OpenOrCreate does not truncate, so an existing longer file keeps its bytes
-				// beyond the newly written data.
-				fs = new FileStream(FilePath, FileMode.OpenOrCreate);
+				// Create truncates an existing file, so it holds exactly the newly written data.
+				fs = new FileStream(FilePath, FileMode.Create);
 				bw = new BinaryWriter(fs);
 				bw.Write(FileData);
 			} finally {

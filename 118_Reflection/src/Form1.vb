@@ -39,7 +39,12 @@ Partial Public Class Form1
         Dim typDynamic As Type, nodTypes As TreeNode, nodAttribute As TreeNode, typArray As Type()
         ' GetTypes throws ReflectionTypeLoadException if any type cannot be loaded. The tree
         ' has already been cleared, so it stays empty then.
-        typArray = asmJustOpened.GetTypes
+        Try
+            typArray = asmJustOpened.GetTypes
+        Catch ex As ReflectionTypeLoadException
+            MessageBox.Show(ex.ToString, "Ungültige Assembly", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End Try
 
         For Each typDynamic In typArray
             ' Nested types appear as Outer+Inner.

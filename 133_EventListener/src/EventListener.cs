@@ -22,7 +22,7 @@ namespace EventListener
 
         public void TaskCompleted(object sender, TaskCompleteEventArgs e)
         {
-            if (TaskCompleteEvent != null) TaskCompleteEvent(sender, e);
+            TaskCompleteEvent?.Invoke(sender, e);
         }
 
 

@@ -58,6 +58,7 @@ namespace TcpClientTest
 				ProjectData.SetProjectError(ex);
 				Exception ex2 = ex;
 				Console.WriteLine(ex2.ToString());
+				tcpClient.Close();
 				ProjectData.ClearProjectError();
 			}
 			// Keeps the console open after success or failure so the output can be read.

@@ -43,6 +43,7 @@ Public Class ColoredMenuItem
         ' Adds 5 pixels of padding, so text measuring 40 by 13 gives an entry of 45 by 18.
         e.ItemHeight = CInt(e.Graphics.MeasureString(Me.Text, ItemFont).Height) + 5
         e.ItemWidth = CInt(e.Graphics.MeasureString(Me.Text, ItemFont).Width) + 5
+        ItemFont.Dispose()
     End Sub
 
     ' Überschreibt die Zeichenlogik für das aktuelle Menüelement.
@@ -71,6 +72,9 @@ Public Class ColoredMenuItem
         Dim ItemFont As New Font("Tahoma", 8, FontStyle.Bold)
         ' Text mit Standardvordergrundfarbe zeichnen
         e.Graphics.DrawString(Me.Text, ItemFont, ForeColorBrush, e.Bounds.Left + 7, e.Bounds.Top + 3)
+        ItemFont.Dispose()
+        ForeColorBrush.Dispose()
+        BackColorBrush.Dispose()
     End Sub
 
     ' Implementierung für die Schnittstellenmethode

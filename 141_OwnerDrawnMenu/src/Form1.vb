@@ -55,9 +55,9 @@ Public Class Form1
         BF.Binder = New MementoBinder()
 
         ' Aktuelle Daten entfernen und Serialisierung öffnen
-        mnuColors.MenuItems.Clear()
-        ' The menu is already cleared, so a missing file leaves it empty when this throws.
+        ' The file is opened first, so a missing file throws while the menu still holds its entries.
         Dim Str As New System.IO.FileStream("MyMenuItem.dat", System.IO.FileMode.Open)
+        mnuColors.MenuItems.Clear()
 
         ' Objekt wiederherstellen
         Dim NumberOfItems As Integer = Str.ReadByte()

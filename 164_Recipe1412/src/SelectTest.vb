@@ -17,7 +17,10 @@ Public Module SelectTest
             conn.Open()
             sda.Fill(ds, "Employees")
         Catch err As Exception
+            ' Without the table there is nothing to list: the error stays readable until Enter.
             Console.WriteLine(err.ToString())
+            Console.ReadLine()
+            Return
         Finally
             ' Closing in Finally releases the connection whether or not Fill succeeds; the
             ' filtering below works only on the in-memory copy.

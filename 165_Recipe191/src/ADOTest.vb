@@ -36,10 +36,13 @@ Public Module ADOTest
             'ado.net DataSet mit ado recorset füllen
             da.Fill(ds, RS, "Customers")
         Catch e As Exception
+            ' Without the table there is nothing to count: the error stays readable until Enter.
             Console.WriteLine(e.ToString)
+            Console.ReadLine()
+            Return
         Finally
             'Verbindung schließen
-            Con.Close()
+            If Con.State = ADODB.ObjectStateEnum.adStateOpen Then Con.Close()
         End Try
 
         'Ergebnis in der Console anzeigen

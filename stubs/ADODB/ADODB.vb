@@ -20,7 +20,18 @@ Namespace ADODB
         Public Sub Close()
             Server.Close()
         End Sub
+
+        Public ReadOnly Property State As Integer
+            Get
+                Return If(Server.State = System.Data.ConnectionState.Open, ObjectStateEnum.adStateOpen, ObjectStateEnum.adStateClosed)
+            End Get
+        End Property
     End Class
+
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
 
     ' A forward-only recordset: its rows are read from the server as they are fetched.
     Public Class Recordset

@@ -44,6 +44,12 @@ public class ComponentTests
                 server.StandardOutput.ReadLine();
                 server.StandardOutput.ReadLine();
                 Assert.Contains("Verbunden.", Run("138", "\n\n"));
+                // a client that leaves after the greeting, before "Bye"
+                using (var client = new System.Net.Sockets.TcpClient("127.0.0.1", 8000))
+                {
+                    new BinaryWriter(client.GetStream()).Write("Hallo");
+                    Assert.Equal("OK", new BinaryReader(client.GetStream()).ReadString());
+                }
                 Assert.Contains("Anschluss geschlossen.", Run("138", "\n\n"));
             }
             finally

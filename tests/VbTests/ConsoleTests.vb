@@ -254,6 +254,13 @@ Public Class ConsoleTests
         Assert.Contains("Dateien stimmen überein.", Run("092", "", a, b))
         Assert.Contains("Keine Übereinstimmung.", Run("092", "", a, c))
         Assert.Contains("Falsche Anzahl von Argumenten.", Run("092", "", a))
+        ' a file that may only be read
+        Process.Start("chattr", "+i " & a).WaitForExit()
+        Try
+            Assert.Contains("Dateien stimmen überein.", Run("092", "", a, b))
+        Finally
+            Process.Start("chattr", "-i " & a).WaitForExit()
+        End Try
     End Sub
 
     <Fact>

@@ -22,6 +22,12 @@ Public Class FormTests
         Assert.Contains("Recipe_2_19.Module1", CType(Find(f, "treeTypes"), Windows.Forms.TreeView).Nodes.Cast(Of Windows.Forms.TreeNode).Select(Function(n) n.Text))
         ChosenPath = IO.Path.Combine(BinFolder("003"), "Recipe219.exe.config")
         Assert.Contains("System.BadImageFormatException", Click(f, "cmdReflect").Single())
+        ' a library whose LogInterfaces.dll is not beside it
+        Dim alone = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        ChosenPath = IO.Path.Combine(alone, "ConsoleLogger.dll")
+        IO.File.Copy(IO.Path.Combine(BinFolder("005"), "ConsoleLogger.dll"), ChosenPath)
+        Assert.Contains("System.Reflection.ReflectionTypeLoadException", Click(f, "cmdReflect").Single())
+        IO.Directory.Delete(alone, True)
         f.Close()
     End Sub
 
@@ -46,6 +52,23 @@ Public Class FormTests
             Assert.False(p.WaitForExit(4000))
             p.Kill()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub P054_ShowsTheFormAgainAfterItIsClosed()
+        Dim closed = 0
+        Dim closer As New Timer() With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each shown In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.Name = "Form1").ToList()
+                                        shown.Close()
+                                        closed += 1
+                                    Next
+                                End Sub
+        closer.Start()
+        Program("054", "Recipe106.exe").GetType("Recipe_10_6.StartModule").GetMethod("Main").Invoke(Nothing, Nothing)
+        closer.Stop()
+        Application.DoEvents()
+        Assert.Equal(2, closed)
     End Sub
 
     <Fact>
@@ -83,8 +106,11 @@ Public Class FormTests
 
     <Fact>
     Public Sub P141_SerializesAndRestoresColouredMenu()
+        IO.File.Delete(IO.Path.Combine(BinFolder("141"), "MyMenuItem.dat"))
         Dim f = Open("141", "OwnerDrawnMenu.exe", "OwnerDrawnMenu.Form1")
         Dim colours = f.Menu.MenuItems(0)
+        Assert.Throws(Of IO.FileNotFoundException)(Sub() Click(f, "cmdDeserialize"))
+        Assert.Equal(4, colours.MenuItems.Count)
         Click(f, "cmdSerialize")
         Assert.Equal(0, colours.MenuItems.Count)
         Click(f, "cmdDeserialize")

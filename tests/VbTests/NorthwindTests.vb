@@ -61,6 +61,22 @@ Public Class NorthwindTests
     End Sub
 
     <Fact>
+    Public Sub P164_P165_ReportAServerThatCannotBeReached()
+        Dim server = Path.Combine(Root, "stubs", "SqlServer", "start")
+        Process.Start("bash", """" & server & """ stop").WaitForExit()
+        Try
+            For Each part In {"164", "165"}
+                Dim output = Run(part, vbLf)
+                Assert.Contains("System.Data.SqlClient.SqlException", output)
+                Assert.DoesNotContain("Unhandled Exception", output)
+            Next
+        Finally
+            Process.Start("bash", """" & server & """ start").WaitForExit()
+            SqlConnection.ClearAllPools()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub P165_CountsCustomersFromRecordset()
         Dim output = Run("165", "").TrimEnd()
         Assert.Contains("Empfangene Datens", output)

@@ -43,6 +43,18 @@ Public Class WebSiteTests
         f.Close()
         Dim stored As String = Path.Combine(Root, "stubs", "state", "galvatia", "GalvaTiaWebServices", "Upload", Path.GetFileName(file))
         Assert.Equal(System.IO.File.ReadAllText(file), System.IO.File.ReadAllText(stored))
+        ' a file that may only be read
+        System.IO.File.AppendAllText(file, " schreibgeschützt")
+        Process.Start("chattr", "+i " & file).WaitForExit()
+        Try
+            f = Open("071", "Recipe168.exe", "Recipe16_8.Form1")
+            ChosenPath = file
+            Assert.Equal({"Upload complete."}, Click(f, "cmdUpload"))
+            f.Close()
+        Finally
+            Process.Start("chattr", "-i " & file).WaitForExit()
+        End Try
+        Assert.Equal(System.IO.File.ReadAllText(file), System.IO.File.ReadAllText(stored))
     End Sub
 
     <Fact>
@@ -56,6 +68,7 @@ Public Class WebSiteTests
     <Fact>
     Public Sub P034_LogoutDropsTheTicket()
         Dim p = Proxy("144", "Recipe169.exe", "Recipe_16_9.localhost.TicketTest")
+        Assert.False(p.Login("Jemand", "test"))
         Assert.True(p.Login("Me", "test"))
         Dim ticket = p.TicketHeaderValue.Ticket
         p.Logout()
