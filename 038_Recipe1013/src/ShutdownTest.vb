@@ -14,6 +14,6 @@ Public Module ShutdownTest
 
    Public Sub Main()
       ' Flags 0 means Logoff, so only the current user's session ends.
-      ExitWindowsEx(0, 0)
+      ExitWindowsEx(ExitWindowsFlags.Logoff, 0)
    End Sub
 End Module
