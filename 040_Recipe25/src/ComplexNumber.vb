@@ -69,14 +69,14 @@ Public Class ComplexNumber
     ''' <param name="complexNumber">Die komplexe Zahl, mit welcher multipliziert werden soll.</param>
     ''' <returns>Das Produkt aus der komplexen Zahlen.</returns>
     Public Function Multiply(ByVal complexNumber As ComplexNumber) As ComplexNumber
-        Dim ac As Double = Me.Real
-        Dim bd As Double = Me.Imaginary
+        Dim a As Double = Me.Real
+        Dim b As Double = Me.Imaginary
         Dim x As Double = complexNumber.Real
         Dim y As Double = complexNumber.Imaginary
 
         ' (a+bi)(x+yi) = (ax-by) + (ay+bx)i. Example: (3+3i)(1-4i) gives 3+12 = 15 and -12+3 = -9,
         ' so 15-9i.
-        Return New ComplexNumber((ac * x) - (bd * y), (ac * y) + (bd * x))
+        Return New ComplexNumber((a * x) - (b * y), (a * y) + (b * x))
     End Function
 
     ''' <summary>
@@ -95,8 +95,8 @@ Public Class ComplexNumber
     ''' <param name="complexNumber">Die komplexe Zahl, durch welche dividiert werden soll.</param>
     ''' <returns>Der Quotient aus den komplexen Zahlen.</returns>
     Public Function DivideBy(ByVal complexNumber As ComplexNumber) As ComplexNumber
-        Dim ac As Double = Me.Real
-        Dim bd As Double = Me.Imaginary
+        Dim a As Double = Me.Real
+        Dim b As Double = Me.Imaginary
         Dim x As Double = complexNumber.Real
         Dim y As Double = complexNumber.Imaginary
 
@@ -106,7 +106,7 @@ Public Class ComplexNumber
 
         ' A zero divisor gives Infinity or NaN parts rather than an exception, because this is
         ' Double division. Example: (15-9i)/(1-4i) gives 51/17 = 3 and 51/17 = 3, so 3+3i.
-        Return New ComplexNumber(((ac * x) + (bd * y)) / modulusSquared, ((bd * x) - (ac * y)) / modulusSquared)
+        Return New ComplexNumber(((a * x) + (b * y)) / modulusSquared, ((b * x) - (a * y)) / modulusSquared)
     End Function
 
     ''' <summary>
