@@ -1,6 +1,6 @@
 Imports System.Xml
 
-Public Module XmlOuputTest
+Public Module XmlOutputTest
 	Public Sub Main()
 		Dim doc As XmlDocument = New XmlDocument
 		doc.Load("..\..\orders.xml")
@@ -28,4 +28,4 @@ Public Module XmlOuputTest
 			DisplayNode(child, depth + 1)
 		Next child
 	End Sub 'DisplayNode
-End Module 'XmlOuputTest
+End Module 'XmlOutputTest
