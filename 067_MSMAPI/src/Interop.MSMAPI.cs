@@ -37,7 +37,7 @@ namespace MSMAPI
             // stay unset.
             Guid g = new Guid(new byte[] { 0xa2, 0x2c, 0xc6, 0x20, 0xda, 0x15, 0x1b, 0x10, 0xb9, 0xa8, 0x44, 0x45, 0x53, 0x54, 0, 0 });
             this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out ppCP);
-            this.m_ConnectionPoint = (UCOMIConnectionPoint) ppCP;
+            this.m_ConnectionPoint = ppCP;
             // Each Init starts a fresh, empty list of sink helpers.
             this.m_aEventSinkHelpers = new ArrayList();
         }
@@ -82,7 +82,7 @@ namespace MSMAPI
             // differs from the session provider.
             Guid g = new Guid(new byte[] { 0xad, 0x2c, 0xc6, 0x20, 0xda, 0x15, 0x1b, 0x10, 0xb9, 0xa8, 0x44, 0x45, 0x53, 0x54, 0, 0 });
             this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out ppCP);
-            this.m_ConnectionPoint = (UCOMIConnectionPoint) ppCP;
+            this.m_ConnectionPoint = ppCP;
             this.m_aEventSinkHelpers = new ArrayList();
         }
 
