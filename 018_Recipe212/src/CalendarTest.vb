@@ -8,7 +8,7 @@ Public Module CalendarTest
 
         ' Era 0 means the calendar's current era, so December 2004 AD is meant.
         Console.WriteLine("Tage im Dezember 2004: " & _
-            greg.GetDaysInMonth(2004, 12, 0).ToString())
+            greg.GetDaysInMonth(2004, 12, Calendar.CurrentEra).ToString())
         Console.WriteLine("Ist 2004 ein Schaltjahr? " & _
             greg.IsLeapYear(2004))
         Console.WriteLine("Tage in 2004: " & _
