@@ -26,15 +26,15 @@ Public Module UdpTest
 
     Dim client As UdpClient = New UdpClient()
     Try
-      Dim s As String
+      Dim line As String
       Do
-        s = Console.ReadLine()
-        If s <> "" Then
+        line = Console.ReadLine()
+        If line <> "" Then
           ' Paket senden
-          Dim sendBytes As Byte() = Encoding.UTF8.GetBytes(s)
+          Dim sendBytes As Byte() = Encoding.UTF8.GetBytes(line)
           client.Send(sendBytes, sendBytes.Length, ep)
         End If
-      Loop Until s = ""
+      Loop Until line = ""
     Catch e As Exception
       Console.WriteLine(e.ToString())
     End Try
@@ -47,10 +47,10 @@ Public Module UdpTest
       Try
         ' Accepts datagrams from any sender.
         Dim receiveBytes As Byte() = listener.Receive(Nothing)
-        Dim str As String = Encoding.UTF8.GetString(receiveBytes)
+        Dim receivedText As String = Encoding.UTF8.GetString(receiveBytes)
 
         ' Daten interpretieren
-        Console.WriteLine(">> " & str)
+        Console.WriteLine(">> " & receivedText)
       Catch e As Exception
         Console.WriteLine(e.ToString())
       End Try
