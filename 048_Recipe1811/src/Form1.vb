@@ -20,17 +20,17 @@ Partial Public Class Form1
         If File.Exists("key.bin") Then
             ' Key laden
             Dim fs As New FileStream("key.bin", FileMode.Open)
-            Dim sw As New StreamReader(fs)
-            RSA.FromXmlString(sw.ReadToEnd)
+            Dim sr As New StreamReader(fs)
+            RSA.FromXmlString(sr.ReadToEnd)
             fs.Close()
         Else
             ' Neuen Key generieren und speichern
             Dim fs As New FileStream("key.bin", FileMode.CreateNew)
-            Dim sr As New StreamWriter(fs)
+            Dim sw As New StreamWriter(fs)
             ' True includes the private part, which decryption needs. Files written earlier
             ' can only be read while this same key.bin is kept.
-            sr.Write(RSA.ToXmlString(True))
-            sr.Flush()
+            sw.Write(RSA.ToXmlString(True))
+            sw.Flush()
             fs.Close()
         End If
     End Sub
