@@ -33,17 +33,17 @@ namespace Recipe_12_14
         {
             // Caption text colour pairs with the caption background, so the word stays readable
             // under the user's theme.
-            SolidBrush brush2, brush1 = new SolidBrush(SystemColors.ActiveCaptionText);
-            brush2 = new SolidBrush(SystemColors.ActiveCaption);
+            SolidBrush captionBrush, textBrush = new SolidBrush(SystemColors.ActiveCaptionText);
+            captionBrush = new SolidBrush(SystemColors.ActiveCaption);
             // Inset five pixels on every side, so ten comes off each dimension: a 300x200 client
             // area fills 290x190 starting at (5,5).
-            e.Graphics.FillRectangle(brush2, (5), (5),
-                (this.ClientRectangle.Width - 10), (this.ClientRectangle.Height - 10));
+            e.Graphics.FillRectangle(captionBrush, 5, 5,
+                this.ClientRectangle.Width - 10, this.ClientRectangle.Height - 10);
             Font font = new Font("Arial", 14);
-            e.Graphics.DrawString("Test", font, brush1, 10, 10);
+            e.Graphics.DrawString("Test", font, textBrush, 10, 10);
             font.Dispose();
-            brush1.Dispose();
-            brush2.Dispose();
+            textBrush.Dispose();
+            captionBrush.Dispose();
         }
     }
 }
