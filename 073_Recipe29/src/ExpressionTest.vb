@@ -1,7 +1,7 @@
 Imports JScriptUtil
 
 Public Module ExpressionTest
-    Public Sub [Main]()
+    Public Sub Main()
         ' Arithmetically this works out to 2 * 6 / 3 = 4.
         Dim testExpression As String = "2 * (5 + 1) / 3"
         Dim e As ExpressionEvaluator = New ExpressionEvaluator()
