@@ -1,10 +1,5 @@
-using Microsoft.VisualBasic; using System; using System.Collections; using System.ComponentModel; using System.Diagnostics; using System.Xml.Serialization; using System.Web.Services; using System;
-using System.Xml.Serialization;
-using System.Web.Services;
+using Microsoft.VisualBasic; using System; using System.Collections; using System.ComponentModel; using System.Diagnostics; using System.Xml.Serialization; using System.Web.Services;
 using System.Web.Services.Protocols;
-using System.ComponentModel;
-using System.Diagnostics;
-using Microsoft.VisualBasic;
 
 namespace Recipe16_8.localhost
 {
