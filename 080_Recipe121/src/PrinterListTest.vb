@@ -2,25 +2,25 @@ Imports System.Drawing.Printing
 Public Module PrinterListTest
   Public Sub Main()
     Dim ps As New PrinterSettings
-    Dim i As String
-    For Each i In PrinterSettings.InstalledPrinters
-      Console.WriteLine(i)
-      ps.PrinterName = i
+    Dim printerName As String
+    For Each printerName In PrinterSettings.InstalledPrinters
+      Console.WriteLine(printerName)
+      ps.PrinterName = printerName
       ' Reuses one settings object, so each printer name is checked before its lists are read.
       If ps.IsValid Then
-        Dim j As PrinterResolution
-        Dim k As PaperSize
+        Dim resolution As PrinterResolution
+        Dim paperSize As PaperSize
         Console.WriteLine("Unterstützte Auflösungen:")
-        For Each j In ps.PrinterResolutions
-          Console.WriteLine("  " & j.ToString)
+        For Each resolution In ps.PrinterResolutions
+          Console.WriteLine("  " & resolution.ToString)
         Next
         Console.WriteLine()
         Console.WriteLine("Unterstützte Papiergrößen:")
-        For Each k In ps.PaperSizes
+        For Each paperSize In ps.PaperSizes
           ' Lists only sizes whose Kind value is a named PaperKind member; any other numeric kind
           ' is skipped.
-          If [Enum].IsDefined(k.Kind.GetType, k.Kind) Then
-            Console.WriteLine("  " & k.ToString)
+          If [Enum].IsDefined(paperSize.Kind.GetType, paperSize.Kind) Then
+            Console.WriteLine("  " & paperSize.ToString)
           End If
         Next
         Console.WriteLine()
