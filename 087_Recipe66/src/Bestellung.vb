@@ -45,7 +45,7 @@ Public Class Bestellung
         node = xmlDoc.GetElementsByTagName("Bestellung")(0)
         ' Attributes are read by position, so the identifier must be the element's first
         ' attribute.
-        ID = CStr(node.Attributes.Item(0).Value)
+        ID = node.Attributes.Item(0).Value
 
         node = xmlDoc.GetElementsByTagName("Kunde")(0)
         Kunde = New Kunde(node.Attributes.Item(0).Value, node.InnerText)
