@@ -174,12 +174,12 @@ Public Class EventLogSoapExtension
     '' at the time. Note: Don't try and change this
     '' contents since you will screw up the SOAP you are receiving/sending
     Private Sub LogMessage(ByVal messageContent As Stream, ByVal message As SoapMessage)
-        Dim il As EventLog
+        Dim log As EventLog
         Dim strEventLog As String
 
         ' strEventLog starts as Nothing. VB string concatenation treats that as empty, so += works
         ' on first use.
-        strEventLog += "Nachricht in: " & CType(message.Stage, SoapMessageStage).ToString & _
+        strEventLog += "Nachricht in: " & message.Stage.ToString & _
                     ControlChars.NewLine
         strEventLog += "Aktion: " & message.Action & ControlChars.NewLine
         strEventLog += "URL: " & message.Url & ControlChars.NewLine
@@ -202,9 +202,9 @@ Public Class EventLogSoapExtension
 
         ''  Ok, Now we add the soap message Message to the
         ''  event log
-        il = New EventLog
-        il.Source = EventSource
-        il.WriteEntry(strEventLog)
+        log = New EventLog
+        log.Source = EventSource
+        log.WriteEntry(strEventLog)
 
     End Sub   '' Don't forget, you can't change the contents of the message
 
