@@ -30,8 +30,7 @@ namespace TestComponent
         /// </summary>
         protected override bool CanBePooled()
         {
-            PooledObject me = this;
-            TimeSpan age = DateTime.Now.Subtract(me.CreatedTime);
+            TimeSpan age = DateTime.Now.Subtract(CreatedTime);
             if (age.TotalMinutes < 5)
                 return true;
             else
