@@ -7,10 +7,10 @@ Public Module EncryptionTest
         Dim Name As String = "Joe Tester"
 
         Dim mStream As New System.IO.MemoryStream()
-        Dim rStream As RijndaelManaged = New RijndaelManaged()
+        Dim rijndael As RijndaelManaged = New RijndaelManaged()
 
         Dim cStream As CryptoStream = New CryptoStream(mStream, _
-            rStream.CreateEncryptor(), CryptoStreamMode.Write)
+            rijndael.CreateEncryptor(), CryptoStreamMode.Write)
 
         Dim binWriter As New BinaryWriter(cStream)
 
@@ -24,7 +24,7 @@ Public Module EncryptionTest
         mStream.Position = 0
 
         ' Decrypts with the same instance, whose random key and IV exist only in memory.
-        cStream = New CryptoStream(mStream, rStream.CreateDecryptor(), _
+        cStream = New CryptoStream(mStream, rijndael.CreateDecryptor(), _
             CryptoStreamMode.Read)
 
         Dim binReader As New BinaryReader(cStream)
