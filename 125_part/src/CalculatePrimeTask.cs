@@ -21,10 +21,10 @@ public class CalculatePrimeTask : IGenericTask
 		int[] factor;
 		int Count = 0;
 		int Max;
-		int prc;
+		int primeIndex;
         
 		MemoryStream myStream = new MemoryStream(inputData);
-		prc = 0;
+		primeIndex = 0;
 		BinaryReader br = new BinaryReader(myStream);
 
 		lower = br.ReadInt32();
@@ -38,14 +38,14 @@ public class CalculatePrimeTask : IGenericTask
 			lower++;
 		}
 
-		Max = (int) System.Math.Round(System.Math.Floor(System.Math.Sqrt((double) upper)));
-		factor = new int[(numbers.GetUpperBound(0) + 1)];
+		Max = (int) System.Math.Floor(System.Math.Sqrt(upper));
+		factor = new int[numbers.Length];
 		for (i = 0; i <= numbers.GetUpperBound(0); i++)
 		{
 			if (numbers[i] < 2) factor[i] = 1;
 			for (j = 2; j <= Max; j++)
 			{
-				if ((numbers[i] != j) & ((numbers[i] % j) == 0))
+				if ((numbers[i] != j) && ((numbers[i] % j) == 0))
 				{
 					factor[i] = 1;
 				}
@@ -59,14 +59,14 @@ public class CalculatePrimeTask : IGenericTask
 			}
 		}
 
-		int[] primes = new int[(Count - 1 + 1)];
+		int[] primes = new int[Count];
 
 		for (i = 0; i <= factor.GetUpperBound(0); i++)
 		{
 			if (factor[i] == 0)
 			{
-				primes[prc] = numbers[i];
-				prc++;
+				primes[primeIndex] = numbers[i];
+				primeIndex++;
 			}
 		}
 
