@@ -28,13 +28,13 @@ namespace RemoteObjects
         {
             // Busy-waits on wall-clock time, keeping a CPU core occupied; a system clock change
             // during the loop lengthens or shortens the wait.
-            DateTime time1 = DateTime.Now;
-            TimeSpan time2;
+            DateTime startTime = DateTime.Now;
+            TimeSpan elapsed;
             do
             {
-                time2 = DateTime.Now.Subtract(time1);
+                elapsed = DateTime.Now.Subtract(startTime);
             }
-            while (!(time2.TotalSeconds > seconds));
+            while (!(elapsed.TotalSeconds > seconds));
         }
     }
 }
