@@ -110,6 +110,6 @@ Public Class Fraction
       Return 0
     End If
     Dim fraction As Fraction = CType(obj, Fraction)
-    Return Me.GetDouble().CompareTo(CObj(fraction.GetDouble()))
+    Return Me.GetDouble().CompareTo(fraction.GetDouble())
   End Function
 End Class
