@@ -1,7 +1,4 @@
-using Microsoft.VisualBasic;
-using Microsoft.VisualBasic.CompilerServices;
 using System;
-using System.Data;
 using System.IO;
 using System.Net;
 using System.Net.Sockets;
@@ -9,7 +6,6 @@ using System.Threading;
 
 namespace TcpClientTest
 {
-	[StandardModule]
 	public sealed class TcpClientConsole
 	{
 		private static NetworkStream Stream;
@@ -26,40 +22,34 @@ namespace TcpClientTest
 				Console.WriteLine("Verbindungsversuch mit Server über Anschluss 8000.");
 				tcpClient.Connect(IPAddress.Parse("127.0.0.1"), 8000);
 				Console.WriteLine("Verbindung hergestellt.");
-				checked
+				Stream = tcpClient.GetStream();
+				BinaryReader binaryReader;
+				BinaryWriter binaryWriter = new BinaryWriter(Stream);
+				binaryReader = new BinaryReader(Stream);
+				binaryWriter.Write("Hallo");
+				// BinaryWriter.Write(string) and ReadString use a length-prefixed format, so
+				// the server must read and write with the same encoding; ReadString blocks
+				// until a full reply arrives.
+				if (binaryReader.ReadString() == "OK")
 				{
-					TcpClientConsole.Stream = tcpClient.GetStream();
-					BinaryReader binaryReader;
-					BinaryWriter binaryWriter = new BinaryWriter(TcpClientConsole.Stream);
-					binaryReader = new BinaryReader(TcpClientConsole.Stream);
-					binaryWriter.Write("Hallo");
-					// BinaryWriter.Write(string) and ReadString use a length-prefixed format, so
-					// the server must read and write with the same encoding; ReadString blocks
-					// until a full reply arrives.
-					if (StringType.StrCmp(binaryReader.ReadString(), "OK", false) == 0)
-					{
-						Console.WriteLine("Verbunden.");
-						Console.WriteLine("Enter drücken, um Verbindung zu trennen.");
-						Console.ReadLine();
-						Console.WriteLine("Trenne Verbindung...");
-						binaryWriter.Write("Bye");
-						binaryReader.ReadString();
-					}
-					else
-					{
-						Console.WriteLine("Verbindung nicht beendet.");
-					}
-					tcpClient.Close();
-					Console.WriteLine("Anschluss geschlossen.");
+					Console.WriteLine("Verbunden.");
+					Console.WriteLine("Enter drücken, um Verbindung zu trennen.");
+					Console.ReadLine();
+					Console.WriteLine("Trenne Verbindung...");
+					binaryWriter.Write("Bye");
+					binaryReader.ReadString();
 				}
+				else
+				{
+					Console.WriteLine("Verbindung nicht beendet.");
+				}
+				tcpClient.Close();
+				Console.WriteLine("Anschluss geschlossen.");
 			}
 			catch (Exception ex)
 			{
-				ProjectData.SetProjectError(ex);
-				Exception ex2 = ex;
-				Console.WriteLine(ex2.ToString());
+				Console.WriteLine(ex.ToString());
 				tcpClient.Close();
-				ProjectData.ClearProjectError();
 			}
 			// Keeps the console open after success or failure so the output can be read.
 			Console.ReadLine();
