@@ -28,21 +28,21 @@ Public Class Form1
     Private Sub cmdSerialize_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSerialize.Click
         ' Variablen für Serialisierung deklarieren
         Dim BF As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter()
-        Dim Str As New System.IO.FileStream("MyMenuItem.dat", System.IO.FileMode.OpenOrCreate)
+        Dim MenuFile As New System.IO.FileStream("MyMenuItem.dat", System.IO.FileMode.OpenOrCreate)
         ' The count is stored as one byte, so more than 255 entries make CByte throw an
         ' OverflowException.
-        Str.WriteByte(CByte(mnuColors.MenuItems.Count))
+        MenuFile.WriteByte(CByte(mnuColors.MenuItems.Count))
 
         ' Objekt serialisieren
         For Each TempMenuItem As ColoredMenuItem In mnuColors.MenuItems
             ' Every entry must be a ColoredMenuItem; any other MenuItem in mnuColors throws an
             ' InvalidCastException here.
             Dim TempMemento As ColoredMenuItemMemento = CType(TempMenuItem.GetMemento(), ColoredMenuItemMemento)
-            BF.Serialize(Str, TempMemento)
+            BF.Serialize(MenuFile, TempMemento)
         Next
 
         ' Stream schließen
-        Str.Close()
+        MenuFile.Close()
 
         ' Aktuelle Daten entfernen
         mnuColors.MenuItems.Clear()
@@ -56,19 +56,19 @@ Public Class Form1
 
         ' Aktuelle Daten entfernen und Serialisierung öffnen
         ' The file is opened first, so a missing file throws while the menu still holds its entries.
-        Dim Str As New System.IO.FileStream("MyMenuItem.dat", System.IO.FileMode.Open)
+        Dim MenuFile As New System.IO.FileStream("MyMenuItem.dat", System.IO.FileMode.Open)
         mnuColors.MenuItems.Clear()
 
         ' Objekt wiederherstellen
-        Dim NumberOfItems As Integer = Str.ReadByte()
+        Dim NumberOfItems As Integer = MenuFile.ReadByte()
         For i As Integer = 1 To NumberOfItems
             ' Mementos come back in the order they were written, one per counted entry.
-            Dim RestoreMemento As ColoredMenuItemMemento = CType(BF.Deserialize(Str), ColoredMenuItemMemento)
+            Dim RestoreMemento As ColoredMenuItemMemento = CType(BF.Deserialize(MenuFile), ColoredMenuItemMemento)
             mnuColors.MenuItems.Add(New ColoredMenuItem(RestoreMemento))
         Next
 
         ' Stream schließen
-        Str.Close()
+        MenuFile.Close()
 
     End Sub
 
