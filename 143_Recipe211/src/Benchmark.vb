@@ -4,9 +4,8 @@ Public Module Benchmark
 
         ' Stoppuhr vorbereiten
         Dim ZeitStart, ZeitEnde As DateTime
-        ' Holds the whole elapsed interval, not just seconds; the output uses its
-        ' TotalMilliseconds.
-        Dim Sekunden As TimeSpan
+        ' The output uses the interval's TotalMilliseconds.
+        Dim Dauer As TimeSpan
 
         ' Startzeit speichern
         ZeitStart = DateTime.Now
@@ -16,10 +15,10 @@ Public Module Benchmark
 
         ' Die Anzahl der vergangenen Millisekunden berechnen, indem die
         ' Startzeit von der aktuellen Zeit verringert wird
-        Sekunden = DateTime.Now.Subtract(ZeitStart)
+        Dauer = DateTime.Now.Subtract(ZeitStart)
 
         ' Das Ergebnis ausgeben
-        Console.WriteLine("Gesamtzeit: " & Sekunden.TotalMilliseconds.ToString())
+        Console.WriteLine("Gesamtzeit: " & Dauer.TotalMilliseconds.ToString())
         ' Waits for Enter so the result stays visible before the program ends.
         Console.ReadLine()
 
