@@ -1,7 +1,7 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    'Die berschreibung von Dispose dient zum Bereinigen der Komponentenliste.
+    'Die Überschreibung von Dispose dient zum Bereinigen der Komponentenliste.
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing Then
             If Not (components Is Nothing) Then
@@ -11,11 +11,11 @@ Partial Public Class Form1
         MyBase.Dispose(disposing)
     End Sub
 
-    'Wird vom Windows Form-Designer bençtigt.
+    'Wird vom Windows Form-Designer benötigt.
     Private components As System.ComponentModel.IContainer
 
-    'Hinweis: Die folgende Prozedur ist fr den Windows Form-Designer erforderlich.
-    'Sie kann mit dem Windows Form-Designer verndert werden.
+    'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
+    'Sie kann mit dem Windows Form-Designer verändert werden.
     'Verwenden Sie nicht den Code-Editor.
     Friend WithEvents cmdSuccessful As System.Windows.Forms.Button
     Friend WithEvents cmdFail As System.Windows.Forms.Button

@@ -3,7 +3,7 @@ Partial Public Class Form1
     Public Sub New()
         MyBase.New()
 
-        'Dieser Aufruf ist fr den Windows Form-Designer erforderlich.
+        'Dieser Aufruf ist für den Windows Form-Designer erforderlich.
         InitializeComponent()
 
     End Sub
