@@ -74,11 +74,11 @@ Public Module AsynchronousInvoke
         ' record the start time
         Dim start As DateTime = DateTime.Now
         ' imitate a complicated task
-        Dim sence As TimeSpan
+        Dim elapsed As TimeSpan
         ' Busy-waits rather than sleeping, so one CPU stays busy for the whole delay.
         Do
-            sence = DateTime.Now.Subtract(start)
-        Loop While sence.TotalSeconds < seconds
+            elapsed = DateTime.Now.Subtract(start)
+        Loop While elapsed.TotalSeconds < seconds
         Return seconds
     End Function
 #End Region
