@@ -3,7 +3,6 @@ namespace Recipe_5_8
     using System;
     using System.IO;
     using System.Collections;
-    using Microsoft.VisualBasic;
 
     public class FileTextSearcher
     {
@@ -85,17 +84,14 @@ namespace Recipe_5_8
             // Only the given folder is searched, because GetFiles with a single pattern does not
             // descend into subfolders.
             FileInfo[] MatchingFiles = dir.GetFiles(this.FileFilter);
-            checked
+            for (i = 0; i < MatchingFiles.Length; i = i + 1)
             {
-                for (i = 0; i < MatchingFiles.Length; i = i + 1)
+                MatchedFile = MatchingFiles[i];
+                if (this.TestFileForMatch(MatchedFile))
                 {
-                    MatchedFile = MatchingFiles[i];
-                    if (this.TestFileForMatch(MatchedFile))
-                    {
-                        this._Matches.Add(MatchedFile);
-                    }
-
+                    this._Matches.Add(MatchedFile);
                 }
+
             }
 
         }
@@ -113,35 +109,32 @@ namespace Recipe_5_8
             string SearchChar;
             int SearchPos = 0;
 
-            checked
+            while (fs.Position != fs.Length)
             {
-                while (fs.Position != fs.Length)
+                // Each byte is turned into one char on its own, so multi-byte text encodings
+                // are not decoded.
+                FileChar = System.Convert.ToChar(fs.ReadByte()).ToString();
+                SearchChar = this.SearchText.Substring(SearchPos, 1);
+                // The third argument is ignoreCase, hence the negation: CaseSensitive true
+                // means an exact compare.
+                if (string.Compare(FileChar, SearchChar, !this.CaseSensitive) == 0)
                 {
-                    // Each byte is turned into one char on its own, so multi-byte text encodings
-                    // are not decoded.
-                    FileChar = Conversions.ToString(System.Convert.ToChar(fs.ReadByte()));
-                    SearchChar = this.SearchText.Substring(SearchPos, 1);
-                    // The third argument is ignoreCase, hence the negation: CaseSensitive true
-                    // means an exact compare.
-                    if (string.Compare(FileChar, SearchChar, !this.CaseSensitive) == 0)
-                    {
-                        SearchPos = SearchPos + 1;
-                    }
-                    else
-                    {
-                        // On a mismatch, start again one character after where the partial match began
-                        fs.Position = fs.Position - SearchPos;
-                        SearchPos = 0;
-                    }
-
-                    // If the whole search text was matched, report a match
-                    if (SearchPos == this.SearchText.Length)
-                    {
-                        fs.Close();
-                        return true;
-                    }
-
+                    SearchPos = SearchPos + 1;
                 }
+                else
+                {
+                    // On a mismatch, start again one character after where the partial match began
+                    fs.Position = fs.Position - SearchPos;
+                    SearchPos = 0;
+                }
+
+                // If the whole search text was matched, report a match
+                if (SearchPos == this.SearchText.Length)
+                {
+                    fs.Close();
+                    return true;
+                }
+
             }
 
             // No match was found in the whole file

@@ -1,4 +1,3 @@
-using Microsoft.VisualBasic;
 using System;
 using System.IO;
 
@@ -11,12 +10,12 @@ namespace Recipe_5_8
         {
             // Only files whose names match *.vb are read, and matching is case-sensitive unless
             // CaseSensitive is set to false before Search.
-            FileTextSearcher @FileSearcher_vb = new FileTextSearcher(@"*.vb", @"MyVariable");
-            @FileSearcher_vb.Search(@"c:\temp");
+            FileTextSearcher fileSearcher = new FileTextSearcher(@"*.vb", @"MyVariable");
+            fileSearcher.Search(@"c:\temp");
 
-            foreach (FileInfo @FoundFile_vb in FileSearcher_vb.Matches)
+            foreach (FileInfo foundFile in fileSearcher.Matches)
             {
-                Console.WriteLine(@FoundFile_vb.FullName);
+                Console.WriteLine(foundFile.FullName);
             }
 
             Console.ReadLine();
