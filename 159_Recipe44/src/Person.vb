@@ -41,13 +41,13 @@ Public Class Person
         End If
 
         Dim vergleichsgrad As Integer
-        Dim personenLeute As Person = CType(obj, Person)
+        Dim anderePerson As Person = CType(obj, Person)
 
-        vergleichsgrad = Nachname.CompareTo(personenLeute.Nachname)
+        vergleichsgrad = Nachname.CompareTo(anderePerson.Nachname)
 
         ' Vorname only breaks ties, so ("Jonas", "Brenner") sorts before ("Anna", "Cramer").
         If vergleichsgrad = 0 Then
-            vergleichsgrad = Vorname.CompareTo(personenLeute.Vorname)
+            vergleichsgrad = Vorname.CompareTo(anderePerson.Vorname)
         End If
 
         Return vergleichsgrad
