@@ -10,14 +10,14 @@ Public Module JaggedArrayTest
         ' Feld für 12 Monate deklarieren:
         Dim days(11)() As Double
         ' Kalender erstellen:
-        Dim myDate As New GregorianCalendar
+        Dim myCalendar As New GregorianCalendar
 
         ' alle Monate des Jahres
         ' Deklarieren von double-Feldern mit einem Element für jeden Tag
         For i = 1 To 12
 
             ' aktuellen Monat zuweisen und Tage zählen:
-            maxDays = myDate.GetDaysInMonth(2002, i, 0)
+            maxDays = myCalendar.GetDaysInMonth(2002, i, GregorianCalendar.CurrentEra)
             ' Feld für Anzahl der Tage in Monat erstellen:
             ReDim days(i - 1)(maxDays - 1)
 
