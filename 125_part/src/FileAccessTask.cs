@@ -10,13 +10,12 @@ public class FileAccessTask : IGenericTask
 	public byte[] DoTask(byte[] inputData)
 	{
 
-		byte[] Result = null;
 		FileStream SourceFile;
 
 		//******Source file creation******
 		SourceFile = new FileStream("myfile.bin",FileMode.Append);
 		SourceFile.Close();
-		return Result;
+		return null;
 
 	}
 }
