@@ -17,7 +17,7 @@ Public Module JaggedArrayTest
         For i = 1 To 12
 
             ' aktuellen Monat zuweisen und Tage zählen:
-            maxDays = myCalendar.GetDaysInMonth(2002, i, GregorianCalendar.CurrentEra)
+            maxDays = myCalendar.GetDaysInMonth(2002, i, Calendar.CurrentEra)
             ' Feld für Anzahl der Tage in Monat erstellen:
             ReDim days(i - 1)(maxDays - 1)
 
