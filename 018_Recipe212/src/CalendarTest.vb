@@ -6,7 +6,7 @@ Public Module CalendarTest
         ' GregorianCalendar inherits from the abstract Calendar
         Dim greg As GregorianCalendar = New GregorianCalendar()
 
-        ' Era 0 means the calendar's current era, so December 2004 AD is meant.
+        ' The current era, so December 2004 AD is meant.
         Console.WriteLine("Tage im Dezember 2004: " & _
             greg.GetDaysInMonth(2004, 12, Calendar.CurrentEra).ToString())
         Console.WriteLine("Ist 2004 ein Schaltjahr? " & _

@@ -13,7 +13,7 @@ Public Module ShutdownTest
    End Enum
 
    Public Sub Main()
-      ' Flags 0 means Logoff, so only the current user's session ends.
+      ' Logoff ends only the current user's session.
       ExitWindowsEx(ExitWindowsFlags.Logoff, 0)
    End Sub
 End Module
